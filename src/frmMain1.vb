@@ -4,8 +4,9 @@ Imports EDOKA_PluginLib.Crypto
 Imports System.IO
 
 Public Class frmMain1
+    Implements EDOKA_PluginLib.IHost
     Private Plugins() As PluginServices.AvailablePlugin '' Array with objects of InstalledPluginType
-    Private objHost As EDOKA_PluginLib.IHost
+    Private objHost As EDOKA_PluginLib.IHost = Me
     Private users As New DataSet
     Private userrechte As Integer
     Private onload As Boolean = True

@@ -44,4 +44,13 @@ Namespace My
             End Get
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.EDOKA_Toolset.My.MySettings
+            Get
+                Return Global.EDOKA_Toolset.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
