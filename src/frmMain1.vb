@@ -71,6 +71,9 @@ Public Class frmMain1
             objPlugin.Initialize(objHost)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            If lstPlugins.SelectedIndex > 0 Then
+                MessageBox.Show("Error " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
             Return
         End Try
 
