@@ -33,7 +33,7 @@ Public Class frmMain1
         Me.Close()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If check_user() = False Then
             End
         End If
@@ -90,10 +90,10 @@ Public Class frmMain1
 
     Private Function Get_Username() As String
 
-        Dim test As String = ouser.Identity.Name
+        Dim accountName As String = ouser.Identity.Name
         ' "DOMAIN\abc" becomes "abc". Without a backslash, IndexOf returns -1 and the whole name
         ' is kept.
-        Return test.Substring(test.IndexOf("\") + 1)
+        Return accountName.Substring(accountName.IndexOf("\") + 1)
 
     End Function
 
