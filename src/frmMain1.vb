@@ -9,7 +9,7 @@ Public Class frmMain1
     Private objHost As EDOKA_PluginLib.IHost = Me
     Private users As New DataSet
     Private userrechte As Integer
-    Private onload As Boolean = True
+    Private loading As Boolean = True
     Dim ouser As New WindowsPrincipal(WindowsIdentity.GetCurrent())
 
 
@@ -55,7 +55,7 @@ Public Class frmMain1
 
         '' Found some plugins, now populate the listbox.
         PopulatePluginList()
-        onload = False
+        loading = False
     End Sub
 
     Private Sub lstPlugins_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lstPlugins.SelectedIndexChanged
