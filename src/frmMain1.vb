@@ -5,7 +5,7 @@ Imports System.IO
 
 Public Class frmMain1
     Implements EDOKA_PluginLib.IHost
-    Private Plugins() As PluginServices.AvailablePlugin '' Array with objects of InstalledPluginType
+    Private Plugins() As PluginServices.AvailablePlugin '' Array with objects of AvailablePlugin
     Private objHost As EDOKA_PluginLib.IHost = Me
     Private users As New DataSet
     Private userrechte As Integer
